@@ -1,3 +1,5 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Chiude dai test le finestre modali: un Timer cerca la finestra aperta del tipo dato e le applica l'azione.
 ''' </summary>

@@ -26,6 +26,27 @@ Module basCostanti
         End Try
 
     End Sub
+
+    ''' <summary>
+    ''' Chrome è installato quando il percorso registrato in App Paths indica un file esistente.
+    ''' </summary>
+    Public Function VerificaChrome() As Boolean
+        Dim PathChrome As String = My.Computer.Registry.GetValue(ChiaveChrome, "", "")
+        Return Len(PathChrome) > 0 AndAlso System.IO.File.Exists(PathChrome)
+    End Function
+
+    Public Sub StampainPDFChrome(ByVal NomeFilePdf As String, ByVal NomeFileHtml As String)
+        Dim ProcessoChrome As New Process
+
+        ProcessoChrome.StartInfo.FileName = My.Computer.Registry.GetValue(ChiaveChrome, "", "")
+        ProcessoChrome.StartInfo.Arguments = "--headless --disable-gpu --print-to-pdf=""" & NomeFilePdf & """ """ & NomeFileHtml & """"
+        ProcessoChrome.StartInfo.UseShellExecute = False
+        ProcessoChrome.Start()
+        ProcessoChrome.WaitForExit()
+    End Sub
+
+    Private Const ChiaveChrome As String = "HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\App Paths\chrome.exe"
+
     ''' <summary>
     ''' Extracts the content of a signed .p7m into its own folder under TEMP. Returns the input path
     ''' if the Chilkat unlock fails, "" if verification fails, otherwise the extracted file path.
