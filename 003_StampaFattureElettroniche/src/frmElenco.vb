@@ -518,6 +518,7 @@ CaricaFile:
                     RowDett.BeginEdit()
                     RowDett.Cells(0).Value = "Dettaglio Linee:"
                     RowDett.EndEdit()
+                    Dim RowRighi As GridEXRow = RowDett
 
                     Dim linee As DettaglioLineeType() = fattureelttbody.DatiBeniServizi.DettaglioLinee
 
@@ -526,7 +527,7 @@ CaricaFile:
                         ' Index 0 must be the RIGHI table among the root's child tables, since its
                         ' child holds the line rows. Reordering the layout's child tables breaks
                         ' this.
-                        RowDett = rptcLista.AddItem(RowDett, rptcLista.RootTable.ChildTables(0).ChildTables(0))
+                        RowDett = rptcLista.AddItem(RowRighi, rptcLista.RootTable.ChildTables(0).ChildTables(0))
                         RowDett.BeginEdit()
                         RowDett.Cells("NRLINEA").Value = Linea.NumeroLinea
                         RowDett.Cells("descrizione").Value = Linea.Descrizione
