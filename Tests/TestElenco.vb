@@ -121,6 +121,23 @@ Public Class TestElenco
     End Sub
 
     <Fact>
+    Public Sub AvvisoDiProvaRiapreLaProceduraGuidata()
+        Prova()
+        Dim Avviso As New frmLicenza
+        Avviso.TipoMessaggio(False)
+        Avviso.Show()
+        Dim Continua As String = ""
+        QuandoAperta("frmAttivazioneLicenza",
+            Sub(f)
+                Continua = Controllo(Of RadioButton)(f, "optTipoLicenza10").Text
+                Controllo(Of Button)(f, "cmdNext").PerformClick()
+            End Sub)
+        Controllo(Of Button)(Avviso, "Button2").PerformClick()
+        Assert.StartsWith("Continua valutazione prodotto", Continua)
+        Assert.True(Avviso.IsDisposed)
+    End Sub
+
+    <Fact>
     Public Sub ImportaCartellaConRigheFiglieConteggiEPeriodo()
         Apri(Cartella("AB", A, B))
 
