@@ -43,7 +43,7 @@ Module Aiuto
     Public Sub AvviaAutoma()
         Messaggi.Clear()
         Risposta = DialogResult.Yes
-        If Automa IsNot Nothing Then Return
+        FermaAutoma()
         Automa = New Timer With {.Interval = 50}
         AddHandler Automa.Tick,
             Sub()
@@ -75,6 +75,11 @@ Module Aiuto
                 Next
             End Sub
         Automa.Start()
+    End Sub
+
+    Public Sub FermaAutoma()
+        If Automa IsNot Nothing Then Automa.Dispose()
+        Automa = Nothing
     End Sub
 
     ''' <summary>Chiama un metodo protetto, come OnClick, come farebbe il controllo stesso.</summary>

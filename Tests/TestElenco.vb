@@ -23,6 +23,7 @@ Public Class TestElenco
         For Each Finestra In Application.OpenForms.OfType(Of Form).ToList()
             Finestra.Close()
         Next
+        FermaAutoma()
     End Sub
 
     Private Shared Function Cartella(Nome As String, ParamArray Nomi() As String) As String
