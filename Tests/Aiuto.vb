@@ -32,6 +32,14 @@ Module Aiuto
         Orologio.Start()
     End Sub
 
+    ''' <summary>Toglie le impostazioni salvate dall'applicazione, se ce ne sono.</summary>
+    Public Sub Pulisci(ByVal Applicazione As String)
+        Try
+            DeleteSetting(Applicazione)
+        Catch
+        End Try
+    End Sub
+
     Public Function Controllo(Of T As Control)(ByVal Finestra As Control, ByVal Nome As String) As T
         Return CType(Finestra.Controls.Find(Nome, True)(0), T)
     End Function

@@ -39,10 +39,7 @@ Public Class TestElenco
     ''' <summary>Avvio del programma: controllo della licenza con la prova scelta nella procedura guidata.</summary>
     Private Shared Function Prova() As Boolean
         Dim Vista As Boolean = False
-        Try
-            DeleteSetting("SYTETOR")
-        Catch
-        End Try
+        Pulisci("SYTETOR")
         QuandoAperta("frmAttivazioneLicenza",
             Sub(f)
                 Vista = True
@@ -353,10 +350,7 @@ Public Class TestElenco
 
     <Fact>
     Public Sub AggiornamentoUnaVoltaAlGiornoELogDiAccesso()
-        Try
-            DeleteSetting("VisualizzaStampaFE")
-        Catch
-        End Try
+        Pulisci("VisualizzaStampaFE")
         basCostanti.ControlloAggiornamentoSito(True)
         Assert.True(IsDate(GetSetting("VisualizzaStampaFE", "Costanti", "Aggiornamento", "")))
         SaveSetting("VisualizzaStampaFE", "Costanti", "Aggiornamento", CStr(Today))

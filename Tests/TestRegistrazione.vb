@@ -1,12 +1,5 @@
 Public Class TestRegistrazione
 
-    Private Shared Sub Pulisci()
-        Try
-            DeleteSetting("SYTETOR")
-        Catch
-        End Try
-    End Sub
-
     ''' <summary>
     ''' Come PrimoControlloLicenza: avvia il controllo, fa agire la procedura guidata e attende la fine.
     ''' </summary>
@@ -24,7 +17,7 @@ Public Class TestRegistrazione
 
     <Fact>
     Public Sub SenzaLicenzaAbbonamentoScaduto()
-        Pulisci()
+        Pulisci("SYTETOR")
         Dim L As New SkeyLicenza.Licenza
         L.ControlloLicenza()
         Assert.Equal(Date.MinValue, L.RestituiscimDataScadenza)
@@ -37,7 +30,7 @@ Public Class TestRegistrazione
 
     <Fact>
     Public Sub ProvaDi10GiorniSalvataContinuataEdEsci()
-        Pulisci()
+        Pulisci("SYTETOR")
         Dim C = Avvio(Sub(f)
                           Controllo(Of RadioButton)(f, "optTipoLicenza10").Checked = True
                           Controllo(Of Button)(f, "cmdNext").PerformClick()

@@ -14,10 +14,7 @@ Public Class TestServizi
 
     <Fact>
     Public Sub AttivazioneOnlineRifiutataPassaAlTelefono()
-        Try
-            DeleteSetting("SYTETOR")
-        Catch
-        End Try
+        Pulisci("SYTETOR")
         Dim Titolo As String = ""
         Using f As New Registrazione.frmAttivazioneLicenza
             f.Show()
