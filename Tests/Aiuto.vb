@@ -65,7 +65,7 @@ Module Aiuto
                             Controllo(Of CheckBox)(Finestra, "chkInvia").Checked = False
                             Controllo(Of Button)(Finestra, "Si_Button").PerformClick()
                         Case "MessageBoxForm"
-                            Messaggi.Add(Finestra.GetType().GetField("msgbox_text", Nascosti).GetValue(Finestra))
+                            Messaggi.Add(TestoMessaggio(Finestra))
                             Finestra.DialogResult = Risposta
                         Case "DialogForm"
                             Dim Dialogo As Object = Finestra.GetType().GetField("owner", Nascosti).GetValue(Finestra)
@@ -84,6 +84,11 @@ Module Aiuto
             End Sub
         Automa.Start()
     End Sub
+
+    ''' <summary>Il testo di una MsgBox aperta.</summary>
+    Public Function TestoMessaggio(ByVal Finestra As Form) As String
+        Return Finestra.GetType().GetField("msgbox_text", Nascosti).GetValue(Finestra)
+    End Function
 
     Public Sub FermaAutoma()
         If Automa IsNot Nothing Then Automa.Dispose()

@@ -4,12 +4,23 @@ Public Class TestServizi
         ServiziLocali.Avvia()
     End Sub
 
-    <Fact>
-    Public Sub SegnalazioneErroreArrivaNellaCasella()
-        Dim Testo As String = "Errore di prova " & Guid.NewGuid().ToString()
-        Dim wsrv As New BrinoTix.WebServiceZallaFen.ServizioErroriZallaFen
-        Assert.True(wsrv.SendMailServizioErroriZallaFen("YOUR_SERVICE_PASSWORD", Testo))
-        Assert.Contains(Testo, IO.File.ReadAllText(ServiziLocali.CasellaPosta()))
+    <Theory>
+    <InlineData("Errore di prova", "Non gestito")>
+    <InlineData("Errore Fatturazione", "Demo")>
+    Public Sub SegnalazioneErroreInviataArrivaNellaCasella(Errore As String, Guida As String)
+        Dim Testo As String = Errore & " " & Guid.NewGuid().ToString()
+        Dim Conferma As String = ""
+        QuandoAperta("frmGestioneErrore",
+            Sub(f)
+                QuandoAperta("MessageBoxForm", Sub(m)
+                                                   Conferma = TestoMessaggio(m)
+                                                   m.Close()
+                                               End Sub)
+                Controllo(Of Button)(f, "Si_Button").PerformClick()
+            End Sub)
+        Assert.Equal("Y", New BrinoTix.clsBrinoTix().GestioneErroreRest_Y_N(Testo))
+        Assert.Equal("La segnalazione è stata inviata. Grazie.", Conferma)
+        Assert.Matches(Text.RegularExpressions.Regex.Escape(Testo) & "\s+Codice macchina: \S+ OS: .* Risposta:SI GUID:" & Guida & "\r?\n", IO.File.ReadAllText(ServiziLocali.CasellaPosta()))
     End Sub
 
     <Fact>
