@@ -68,4 +68,28 @@ Public Class TestRegistrazione
         Assert.False(C.PresenzaLicenza)
     End Sub
 
+    ''' <summary>
+    ''' L'acquisto apre l'indirizzo con stubs/rundll32.exe, che ApriLink trova nel PATH; senza DISPLAY
+    ''' non si apre nulla.
+    ''' </summary>
+    <Fact>
+    Public Sub AcquistaLicenzaChiudeSenzaLicenza()
+        Pulisci("SYTETOR")
+        Dim Percorso As String = Environment.GetEnvironmentVariable("PATH")
+        Dim Schermo As String = Environment.GetEnvironmentVariable("DISPLAY")
+        Try
+            Dim C = Avvio(Sub(f)
+                              Environment.SetEnvironmentVariable("PATH", IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs")) & IO.Path.PathSeparator & Percorso)
+                              Environment.SetEnvironmentVariable("DISPLAY", Nothing)
+                              Controllo(Of RadioButton)(f, "optAcquista").Checked = True
+                              Controllo(Of Button)(f, "cmdNext").PerformClick()
+                          End Sub)
+            Assert.False(C.PresenzaLicenza)
+        Finally
+            Environment.SetEnvironmentVariable("PATH", Percorso)
+            Environment.SetEnvironmentVariable("DISPLAY", Schermo)
+        End Try
+        Assert.Equal("", New SkeyLicenza.Licenza().RecuperaLicenza)
+    End Sub
+
 End Class
