@@ -348,9 +348,19 @@ Public Class TestElenco
         Assert.Equal("Versione " & GetType(frmElenco).Assembly.GetName().Version.ToString, Versione)
     End Sub
 
+    ''' <summary>
+    ''' Il programma di aggiornamento e il log di accesso sono i sostituti di stubs/ZallaFenLiveUpdate, che
+    ''' annotano in TEMP il programma e la versione scritti nelle impostazioni.
+    ''' </summary>
     <Fact>
     Public Sub AggiornamentoUnaVoltaAlGiornoELogDiAccesso()
+        Dim Aggiornamenti As String = Path.Combine(Temp, "ZallaFenLiveUpdate.txt")
+        Dim Accessi As String = Path.Combine(Temp, "ZallaFenLogAccesso.txt")
+        Dim Linee = Function(Nome As String) If(File.Exists(Nome), File.ReadAllLines(Nome), {})
+        File.Delete(Aggiornamenti)
+        File.Delete(Accessi)
         Pulisci("VisualizzaStampaFE")
+        SaveSetting("ZallaFenLiveUpdate", "Costanti", "PathLiveUpdate", Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "ZallaFenLiveUpdate")) & "/")
         basCostanti.ControlloAggiornamentoSito(True)
         Assert.True(IsDate(GetSetting("VisualizzaStampaFE", "Costanti", "Aggiornamento", "")))
         SaveSetting("VisualizzaStampaFE", "Costanti", "Aggiornamento", CStr(Today))
@@ -359,10 +369,14 @@ Public Class TestElenco
         SaveSetting("VisualizzaStampaFE", "Costanti", "Aggiornamento", CStr(Today.AddDays(-1)))
         basCostanti.ControlloAggiornamentoSito(True)
         Assert.Equal(Today, CDate(GetSetting("VisualizzaStampaFE", "Costanti", "Aggiornamento", "")).Date)
+        basCostanti.ControlloAggiornamentoSito(False)
+        Attendi(Function() Linee(Aggiornamenti).Length >= 3)
+        Assert.Equal(3, Linee(Aggiornamenti).Length)
+        Assert.All(Linee(Aggiornamenti), Sub(r) Assert.EndsWith(" VisualizzaStampaFE 1000000", r))
 
         basCostanti.LanciaLogDiAccesso()
-        Assert.Equal("VisualizzaStampaFE", GetSetting("ZallaFenLiveUpdate", "InfoProgramma", "NomeProgramma", ""))
-        Assert.Equal("1000000", GetSetting("ZallaFenLiveUpdate", "InfoProgramma", "RelProgramma", ""))
+        Attendi(Function() Linee(Accessi).Length > 0)
+        Assert.EndsWith(" VisualizzaStampaFE 1000000", Assert.Single(Linee(Accessi)))
     End Sub
 
 End Class
