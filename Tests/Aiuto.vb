@@ -15,6 +15,8 @@ Module Aiuto
     Public Risposta As DialogResult = DialogResult.Yes
     Public PercorsoDialogo As String = ""
     Private Automa As Timer
+    ''' <summary>La cartella stubs/ del progetto, accanto a Tests.</summary>
+    Public ReadOnly CartellaStubs As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs"))
 
     Public Sub QuandoAperta(ByVal NomeTipo As String, ByVal Azione As Action(Of Form))
         Dim Orologio As New Timer With {.Interval = 100}

@@ -360,7 +360,7 @@ Public Class TestElenco
         File.Delete(Aggiornamenti)
         File.Delete(Accessi)
         Pulisci("VisualizzaStampaFE")
-        SaveSetting("ZallaFenLiveUpdate", "Costanti", "PathLiveUpdate", Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "ZallaFenLiveUpdate")) & "/")
+        SaveSetting("ZallaFenLiveUpdate", "Costanti", "PathLiveUpdate", Path.Combine(CartellaStubs, "ZallaFenLiveUpdate") & "/")
         basCostanti.ControlloAggiornamentoSito(True)
         Assert.True(IsDate(GetSetting("VisualizzaStampaFE", "Costanti", "Aggiornamento", "")))
         SaveSetting("VisualizzaStampaFE", "Costanti", "Aggiornamento", CStr(Today))

@@ -79,7 +79,7 @@ Public Class TestRegistrazione
         Dim Schermo As String = Environment.GetEnvironmentVariable("DISPLAY")
         Try
             Dim C = Avvio(Sub(f)
-                              Environment.SetEnvironmentVariable("PATH", IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs")) & IO.Path.PathSeparator & Percorso)
+                              Environment.SetEnvironmentVariable("PATH", CartellaStubs & IO.Path.PathSeparator & Percorso)
                               Environment.SetEnvironmentVariable("DISPLAY", Nothing)
                               Controllo(Of RadioButton)(f, "optAcquista").Checked = True
                               Controllo(Of Button)(f, "cmdNext").PerformClick()

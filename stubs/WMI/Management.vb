@@ -18,8 +18,9 @@ Namespace System.Management
             Dim Oggetti As New List(Of ManagementObject)
             Dim Classe As String = Regex.Match(Interrogazione, "\bFrom\s+(\w+)", RegexOptions.IgnoreCase).Groups(1).Value
             If String.Equals(Classe, "Win32_Processor", StringComparison.OrdinalIgnoreCase) AndAlso File.Exists("/proc/cpuinfo") Then
-                For Each Riga In File.ReadLines("/proc/cpuinfo").Where(Function(r) Regex.IsMatch(r, "^processor\s*:"))
-                    Oggetti.Add(New ManagementObject("ProcessorID", IdentificativoMacchina()))
+                Dim Codice As String = IdentificativoMacchina()
+                For i As Integer = 1 To File.ReadLines("/proc/cpuinfo").Count(Function(r) Regex.IsMatch(r, "^processor\s*:"))
+                    Oggetti.Add(New ManagementObject("ProcessorID", Codice))
                 Next
             End If
             Return New ManagementObjectCollection(Oggetti)
