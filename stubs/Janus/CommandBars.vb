@@ -96,7 +96,7 @@ Namespace Janus.Windows.UI.CommandBars
             End Select
             If immagine >= 0 AndAlso gestore.ImageList IsNot Nothing AndAlso immagine < gestore.ImageList.Images.Count Then voce.Image = gestore.ImageList.Images(immagine)
             If stile = CommandStyle.Text Then voce.DisplayStyle = ToolStripItemDisplayStyle.Text
-            If stile = CommandStyle.Image AndAlso voce.Image IsNot Nothing Then voce.DisplayStyle = ToolStripItemDisplayStyle.Image
+            If stile = CommandStyle.Image AndAlso voce.Image IsNot Nothing AndAlso Not suMenu Then voce.DisplayStyle = ToolStripItemDisplayStyle.Image
             voce.ToolTipText = If(ToolTipText <> "", ToolTipText, o.ToolTipText)
             If TypeOf voce Is ToolStripDropDownItem Then
                 figli.ForEach(Sub(f) f.AggiungiVoci(CType(voce, ToolStripDropDownItem).DropDownItems, True, gestore, esegui))
