@@ -302,10 +302,35 @@ Public Class TestElenco
 
     <Fact>
     Public Sub RaggruppaEspandiComprimiSvuota()
+        Microsoft.Win32.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\App Paths\chrome.exe", "", Path.Combine(CartellaStubs, "chrome.sh"))
         Apri(Cartella("AB", A, B))
+        Dim Lista As GridEX = Elenco.rptcLista
         Comando(Elenco, "Raggruppa")
-        Assert.True(Elenco.rptcLista.GroupByBoxVisible)
+        Assert.True(Lista.GroupByBoxVisible)
         Assert.True(Elenco.Raggruppa.Checked)
+
+        Dim Riquadro As Label = Lista.Controls.OfType(Of Label).Single()
+        Chiama(Riquadro, "OnDragDrop", New DragEventArgs(New DataObject(Lista.RootTable.Columns("CEDENTE")), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
+        Assert.Equal({"Gruppo", "Bianchi Informatica S.p.A.", "Bianchi Informatica S.p.A.", "Gruppo", "Tipografia Rossi S.r.l."},
+                     Righe(Lista).Select(Function(r) If(r.RowType = RowType.GroupHeader, "Gruppo", CStr(r.Cells("CEDENTE").Value))).ToArray())
+
+        ' Selezionati il gruppo di Bianchi e la fattura di Rossi: il pdf è della sola fattura.
+        Dim Griglia As DataGridView = Lista.Controls.OfType(Of DataGridView).Single()
+        Attendi(Function() Griglia.Rows.Count = 5)
+        Griglia.Rows(0).Selected = True
+        Griglia.Rows(4).Selected = True
+        Chiama(Griglia, "OnKeyUp", New KeyEventArgs(Keys.ControlKey))
+        PercorsoDialogo = Cartella("Pdf")
+        Comando(Elenco, "Stampa in pdf")
+        Assert.Equal("Creazione terminata", Messaggi.Last)
+        Assert.Equal({"IT01234567890_00001.pdf"}, Directory.GetFiles(PercorsoDialogo).Select(AddressOf Path.GetFileName).ToArray())
+
+        Comando(Elenco, "Comprimi")
+        Assert.Equal(2, Lista.RowCount)
+        Chiama(Riquadro, "OnClick", EventArgs.Empty)
+        Assert.Equal(3, Lista.RowCount)
+        Assert.All(Righe(Lista), Sub(r) Assert.Equal(RowType.DataRow, r.RowType))
+
         Comando(Elenco, "Espandi")
         Assert.True(Elenco.rptcLista.RowCount > 3)
         Comando(Elenco, "Comprimi")

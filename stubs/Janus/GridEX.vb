@@ -21,6 +21,10 @@ Namespace Janus.Windows.GridEX
         Private mRaggruppa As Boolean
         Private mOrigine As Object
         Private mMembro As String
+        Private testoRaggruppa As String
+        Private colonnaGruppo As GridEXColumn
+        Private ReadOnly gruppi As New Dictionary(Of String, GridEXRow)
+        Private trascinata As GridEXColumn
         Private Const Rientro As Integer = 18
 
         Public Event FormattingRow As EventHandler(Of RowLoadEventArgs)
@@ -43,6 +47,10 @@ Namespace Janus.Windows.GridEX
             lblRaggruppa.Visible = False
             lblRaggruppa.BackColor = Color.Gainsboro
             lblRaggruppa.TextAlign = ContentAlignment.MiddleLeft
+            lblRaggruppa.AllowDrop = True
+            AddHandler lblRaggruppa.DragEnter, Sub(s, e) e.Effect = If(e.Data.GetDataPresent(GetType(GridEXColumn)), DragDropEffects.Move, DragDropEffects.None)
+            AddHandler lblRaggruppa.DragDrop, Sub(s, e) Raggruppa(CType(e.Data.GetData(GetType(GridEXColumn)), GridEXColumn))
+            AddHandler lblRaggruppa.Click, Sub() Raggruppa(Nothing)
             Controls.Add(griglia)
             Controls.Add(lblRaggruppa)
         End Sub
@@ -59,7 +67,8 @@ Namespace Janus.Windows.GridEX
 
         Public WriteOnly Property BuiltInTextsData As String
             Set(value As String)
-                lblRaggruppa.Text = XElement.Parse(value).Element("GroupByBoxInfo")?.Value
+                testoRaggruppa = XElement.Parse(value).Element("GroupByBoxInfo")?.Value
+                lblRaggruppa.Text = testoRaggruppa
             End Set
         End Property
 
@@ -187,20 +196,23 @@ Namespace Janus.Windows.GridEX
 
         Public Sub ClearItems()
             Righe.Clear()
+            gruppi.Clear()
             corrente = Nothing
             selezionate.Clear()
             Segna()
         End Sub
 
         Public Sub ExpandRecords()
-            Espandi(Righe, True)
+            Mostrate()
+            Espandi(gruppi.Values.Concat(Righe), True)
         End Sub
 
         Public Sub CollapseRecords()
-            Espandi(Righe, False)
+            Mostrate()
+            Espandi(gruppi.Values.Concat(Righe), False)
         End Sub
 
-        Private Sub Espandi(elenco As List(Of GridEXRow), valore As Boolean)
+        Private Sub Espandi(elenco As IEnumerable(Of GridEXRow), valore As Boolean)
             For Each r In elenco
                 r.Espansa = valore
                 Espandi(r.Figlie, valore)
@@ -281,11 +293,26 @@ Namespace Janus.Windows.GridEX
             Return criteri.All(Function(c) GridEXFilterCondition.Contiene(r.Cells(c.Key)?.Value, c.Value))
         End Function
 
+        ' Raggruppate, le righe che passano i filtri stanno sotto la riga di gruppo del loro valore;
+        ' le righe di gruppo restano le stesse finche' non cambia il raggruppamento.
         Private Function Mostrate() As List(Of GridEXRow)
             Dim elenco As New List(Of GridEXRow)
-            For Each r In Righe
-                If Passa(r) Then Accoda(elenco, r)
-            Next
+            Dim passano As List(Of GridEXRow) = Righe.FindAll(AddressOf Passa)
+            If colonnaGruppo Is Nothing Then
+                passano.ForEach(Sub(r) Accoda(elenco, r))
+            Else
+                For Each g In passano.GroupBy(Function(r) Testo(r.Cells(colonnaGruppo.Key).Value)).OrderBy(Function(k) k.First().Cells(colonnaGruppo.Key).Value, Comparer(Of Object).Default)
+                    Dim testa As GridEXRow = Nothing
+                    If Not gruppi.TryGetValue(g.Key, testa) Then
+                        testa = New GridEXRow(Me, tabRadice, Nothing) With {.Tipo = RowType.GroupHeader, .Espansa = True}
+                        gruppi(g.Key) = testa
+                    End If
+                    testa.Figlie.Clear()
+                    testa.Figlie.AddRange(g)
+                    testa.Intestazione = colonnaGruppo.Titolo & ": " & g.Key & " (" & g.Count() & ")"
+                    Accoda(elenco, testa)
+                Next
+            End If
             Dim insieme As New HashSet(Of GridEXRow)(elenco)
             If Not insieme.Contains(corrente) Then corrente = Nothing
             selezionate.RemoveAll(Function(r) Not insieme.Contains(r))
@@ -295,6 +322,14 @@ Namespace Janus.Windows.GridEX
         Private Sub Accoda(elenco As List(Of GridEXRow), r As GridEXRow)
             elenco.Add(r)
             If r.Espansa Then r.Figlie.ForEach(Sub(f) Accoda(elenco, f))
+        End Sub
+
+        ' Raggruppa per la colonna, o toglie il raggruppamento con Nothing.
+        Private Sub Raggruppa(colonna As GridEXColumn)
+            colonnaGruppo = colonna
+            gruppi.Clear()
+            lblRaggruppa.Text = If(colonna Is Nothing, testoRaggruppa, colonna.Titolo)
+            Segna()
         End Sub
 
         ' Il ridisegno e' rimandato al giro di messaggi, cosi' un caricamento lungo lo fa una volta.
@@ -376,14 +411,18 @@ Namespace Janus.Windows.GridEX
             Dim riga As DataGridViewRow = griglia.Rows(e.RowIndex)
             Dim r As GridEXRow = TryCast(riga.Tag, GridEXRow)
             Dim t As GridEXTable = If(r Is Nothing, TryCast(riga.Tag, GridEXTable), r.Tabella)
-            If t Is Nothing OrElse t Is tabRadice Then Return
+            If t Is Nothing OrElse t Is tabRadice AndAlso r.RowType = RowType.DataRow Then Return
             e.Handled = True
             Dim b As Rectangle = e.RowBounds
-            e.Graphics.FillRectangle(If(riga.Selected, SystemBrushes.Highlight, If(r Is Nothing, Brushes.Gainsboro, Brushes.White)), b)
+            e.Graphics.FillRectangle(If(riga.Selected, SystemBrushes.Highlight, If(r Is Nothing OrElse r.RowType = RowType.GroupHeader, Brushes.Gainsboro, Brushes.White)), b)
             e.Graphics.DrawLine(Pens.LightGray, b.Left, b.Bottom - 1, b.Right, b.Bottom - 1)
             Dim x As Integer = Inizio(t)
             Dim formato As TextFormatFlags = TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis Or TextFormatFlags.NoPrefix
             If r IsNot Nothing Then TextRenderer.DrawText(e.Graphics, Simbolo(r), griglia.Font, New Rectangle(x - Rientro, b.Y, Rientro, b.Height), Color.Black, formato)
+            If r?.RowType = RowType.GroupHeader Then
+                TextRenderer.DrawText(e.Graphics, r.Intestazione, griglia.Font, New Rectangle(x, b.Y, b.Right - x, b.Height), If(riga.Selected, SystemColors.HighlightText, Color.Black), formato)
+                Return
+            End If
             For Each c In t.Columns.Where(Function(k) k.Visible)
                 Dim colore As Color = If(riga.Selected, SystemColors.HighlightText, If(c.Collegamento AndAlso r IsNot Nothing, Color.Blue, Color.Black))
                 Using f As New Font(griglia.Font, If(r Is Nothing, FontStyle.Bold, If(c.Collegamento, FontStyle.Underline, FontStyle.Regular)))
@@ -412,6 +451,22 @@ Namespace Janus.Windows.GridEX
             End If
         End Sub
 
+        ' Un'intestazione di colonna trascinata col tasto sinistro si puo' lasciare sul riquadro
+        ' del raggruppamento, se e' visibile; vicino ai bordi l'intestazione si allarga.
+        Private Sub griglia_MouseDown(sender As Object, e As MouseEventArgs) Handles griglia.MouseDown
+            Dim h As DataGridView.HitTestInfo = griglia.HitTest(e.X, e.Y)
+            Dim b As Rectangle = If(h.ColumnIndex >= 0, griglia.GetColumnDisplayRectangle(h.ColumnIndex, False), Rectangle.Empty)
+            Dim suTitolo As Boolean = e.Button = MouseButtons.Left AndAlso h.Type = DataGridViewHitTestType.ColumnHeader AndAlso e.X > b.Left + 5 AndAlso e.X < b.Right - 5
+            trascinata = If(suTitolo, TryCast(griglia.Columns(h.ColumnIndex).Tag, GridEXColumn), Nothing)
+        End Sub
+
+        Private Sub griglia_MouseMove(sender As Object, e As MouseEventArgs) Handles griglia.MouseMove
+            If trascinata Is Nothing OrElse e.Button <> MouseButtons.Left OrElse Not lblRaggruppa.Visible Then Return
+            Dim colonna As GridEXColumn = trascinata
+            trascinata = Nothing
+            griglia.DoDragDrop(colonna, DragDropEffects.Move)
+        End Sub
+
         ' Un clic su una riga la rende corrente e solleva Click; su una cella collegamento anche
         ' LinkClicked; sul simbolo di espansione apre o chiude la riga.
         Private Sub griglia_CellMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles griglia.CellMouseClick
@@ -420,7 +475,9 @@ Namespace Janus.Windows.GridEX
             If r Is Nothing Then Return
             Dim colonna As GridEXColumn
             Dim x As Integer = griglia.GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, False).X + e.X - Inizio(r.Tabella)
-            If r.Parent Is Nothing Then
+            If r.RowType = RowType.GroupHeader Then
+                colonna = Nothing
+            ElseIf r.Parent Is Nothing Then
                 colonna = TryCast(griglia.Columns(e.ColumnIndex).Tag, GridEXColumn)
                 x = If(colonna Is Nothing, -1, 0)
             Else

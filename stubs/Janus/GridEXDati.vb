@@ -37,6 +37,7 @@ Namespace Janus.Windows.GridEX
     End Enum
     Public Enum RowType
         DataRow
+        GroupHeader
     End Enum
     Public Enum ConditionOperator
         Contains
@@ -193,6 +194,8 @@ Namespace Janus.Windows.GridEX
         Friend ReadOnly Tabella As GridEXTable
         Friend ReadOnly Figlie As New List(Of GridEXRow)
         Friend Espansa As Boolean
+        Friend Tipo As RowType
+        Friend Intestazione As String
         Friend ReadOnly Valori As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
 
         Friend Sub New(griglia As GridEX, tabella As GridEXTable, genitore As GridEXRow)
@@ -207,7 +210,7 @@ Namespace Janus.Windows.GridEX
 
         Public ReadOnly Property RowType As RowType
             Get
-                Return RowType.DataRow
+                Return Tipo
             End Get
         End Property
 
