@@ -106,6 +106,11 @@ Public Class TestElenco
         Chiama(Griglia, "OnClick", EventArgs.Empty)
     End Sub
 
+    ''' <summary>Lo script di stubs/ che fa da Chrome per "Stampa in pdf", dove VerificaChrome lo cerca.</summary>
+    Private Shared Sub RegistraChrome()
+        Microsoft.Win32.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\App Paths\chrome.exe", "", Path.Combine(CartellaStubs, "chrome.sh"))
+    End Sub
+
     Private Shared Function Conteggi(Griglia As GridEX, Colonna As String) As Dictionary(Of String, Integer)
         Return Righe(Griglia).ToDictionary(Function(r) CStr(r.Cells(Colonna).Value), Function(r) CInt(r.Cells("CONTA").Value))
     End Function
@@ -263,8 +268,7 @@ Public Class TestElenco
 
     <Fact>
     Public Sub StampaInPdfDiUnaRigaDiDettaglio()
-        Dim Chrome As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "chrome.sh"))
-        Microsoft.Win32.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\App Paths\chrome.exe", "", Chrome)
+        RegistraChrome()
         Apri(Cartella("AB", A, B))
         PercorsoDialogo = Cartella("Pdf")
         Elenco.rptcLista.ExpandRecords()
@@ -302,7 +306,7 @@ Public Class TestElenco
 
     <Fact>
     Public Sub RaggruppaEspandiComprimiSvuota()
-        Microsoft.Win32.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\App Paths\chrome.exe", "", Path.Combine(CartellaStubs, "chrome.sh"))
+        RegistraChrome()
         Apri(Cartella("AB", A, B))
         Dim Lista As GridEX = Elenco.rptcLista
         Comando(Elenco, "Raggruppa")
