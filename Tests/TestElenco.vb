@@ -170,9 +170,11 @@ Public Class TestElenco
     Public Sub CartellaScelta_RicordataAlProssimoAvvio_SenzaIdFiscaleIVA()
         Apri(Cartella("AB", A, B))
         Dim Scelta As String = Cartella("C", C)
+        File.WriteAllText(Path.Combine(Scelta, "IT09876543210_000A2_RC_001.xml"), "<?xml version=""1.0""?><RicevutaConsegna><IdentificativoSdI>1</IdentificativoSdI></RicevutaConsegna>")
         PercorsoDialogo = Scelta
         Comando(Elenco, "Imposta cartella di lavoro")
         Assert.Equal(Scelta, GetSetting("FatturaPA", "Costanti", "UltimaPath", ""))
+        Assert.Contains(Path.Combine(Scelta, "IT09876543210_000A2_RC_001.xml") & " non è una fattura elettronica e non è stato importato", String.Join(vbLf, Messaggi))
         Elenco.Close()
 
         Apri(GetSetting("FatturaPA", "Costanti", "UltimaPath", ""))
@@ -238,7 +240,8 @@ Public Class TestElenco
 
     <Fact>
     Public Sub AnteprimaLateraleConIlFoglioDelModulo()
-        Apri(Cartella("AB", A, B))
+        File.Delete(Path.Combine(Temp, Path.ChangeExtension(B, ".html")))
+        Apri(Cartella("AB", A, B & "|" & Path.ChangeExtension(B, ".XML")))
         Dim Html As Func(Of String, String) = Function(Nome) File.ReadAllText(Path.Combine(Temp, Path.ChangeExtension(Nome, ".html")))
 
         Clic(Elenco.rptcLista, Fattura(Elenco.rptcLista, "12"))
@@ -347,13 +350,19 @@ Public Class TestElenco
 
     ''' <summary>
     ''' Mono scrive i profili con i percorsi C:\WelvaNor\... in C:/WelvaNor sotto la cartella corrente, ma
-    ''' File.Exists non li vede: qui si prova il salvataggio in chiusura e che il ripristino non li riscriva.
+    ''' File.Exists non li vede: qui si prova il salvataggio in chiusura e che il ripristino non li riscriva;
+    ''' in una cartella con spazi, il profilo della lista si salva e si ricarica.
     ''' </summary>
     <Fact>
     Public Sub ProfiloSalvatoInChiusuraMaNonDopoIlRipristino()
         Dim Profili = {Path.Combine(Radice, "C:", "WelvaNor", "StampaFattureElettroniche"), Path.Combine(Radice, "C:", "WelvaNor", "StampaFattureElettronicheLista")}
         Apri(Cartella("AB", A, B))
         Elenco.rptcLista.RootTable.Columns("NOMEFILEXML").Visible = True
+        Dim ConSpazi As String = Path.Combine(Cartella("Con spazi"), "Lista prova")
+        basCostanti.SalvaProfiloListe(Elenco.rptcLista, ConSpazi)
+        Elenco.rptcLista.RootTable.Columns("NOMEFILEXML").Visible = False
+        basCostanti.RichiamaProfileListe(Elenco.rptcLista, ConSpazi)
+        Assert.True(Elenco.rptcLista.RootTable.Columns("NOMEFILEXML").Visible)
         Comando(Elenco, "Esci")
         Assert.All(Profili, Sub(p) Assert.True(File.Exists(p)))
         Assert.Contains("Chiave=""NOMEFILEXML"" Titolo=""File xml"" Larghezza=""250"" Visibile=""True""", File.ReadAllText(Profili(1)))
@@ -390,6 +399,10 @@ Public Class TestElenco
         File.Delete(Accessi)
         Pulisci("VisualizzaStampaFE")
         SaveSetting("ZallaFenLiveUpdate", "Costanti", "PathLiveUpdate", Path.Combine(CartellaStubs, "ZallaFenLiveUpdate") & "/")
+        SaveSetting("ZallaFenLiveUpdate", "VisualizzaStampaFE", "Priorità", "0")
+        basCostanti.ControlloAggiornamentoSito(True)
+        DeleteSetting("ZallaFenLiveUpdate", "VisualizzaStampaFE")
+        Assert.Equal("", GetSetting("VisualizzaStampaFE", "Costanti", "Aggiornamento", ""))
         basCostanti.ControlloAggiornamentoSito(True)
         Assert.True(IsDate(GetSetting("VisualizzaStampaFE", "Costanti", "Aggiornamento", "")))
         SaveSetting("VisualizzaStampaFE", "Costanti", "Aggiornamento", CStr(Today))

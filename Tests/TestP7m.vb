@@ -29,12 +29,14 @@ Public Class TestP7m
         GenFirma.AddCertificates(CollectionUtilities.CreateStore({Certificato}))
         Dim Nome As String = "IT01234567890_TestP7m"
         Dim Temp As String = Environment.GetEnvironmentVariable("TEMP")
-        System.IO.File.WriteAllBytes(System.IO.Path.Combine(Temp, Nome & ".xml.p7m"), GenFirma.Generate(New CmsProcessableByteArray(Xml), True).GetEncoded())
+        For Each Estensione In {".xml.p7m", ".XML.P7M"}
+            System.IO.File.WriteAllBytes(System.IO.Path.Combine(Temp, Nome & Estensione), GenFirma.Generate(New CmsProcessableByteArray(Xml), True).GetEncoded())
 
-        Dim Estratto As String = StampaFattureElettroniche.basCostanti.estraiP7m(System.IO.Path.Combine(Temp, Nome & ".xml.p7m"))
+            Dim Estratto As String = StampaFattureElettroniche.basCostanti.estraiP7m(System.IO.Path.Combine(Temp, Nome & Estensione))
 
-        Assert.Equal(Temp & "\" & Nome & "\" & Nome & ".xml", Estratto)
-        Assert.Equal(Xml, System.IO.File.ReadAllBytes(Estratto))
+            Assert.Equal(Temp & "\" & Nome & "\" & Nome & Left(Estensione, 4), Estratto)
+            Assert.Equal(Xml, System.IO.File.ReadAllBytes(Estratto))
+        Next
     End Sub
 
 End Class

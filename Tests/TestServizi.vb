@@ -24,6 +24,28 @@ Public Class TestServizi
     End Sub
 
     <Fact>
+    Public Sub SegnalazioneSenzaServizioAvvisaEContinua()
+        Dim Impostazioni = BrinoTix.My.MySettings.Default
+        Dim Indirizzo As String = Impostazioni("BrinoTix_zallafen_ServizioErroriZallaFen")
+        Impostazioni("BrinoTix_zallafen_ServizioErroriZallaFen") = "http://localhost:18081/ServizioErroriZallaFen.asmx"
+        Dim Avviso As String = ""
+        QuandoAperta("frmGestioneErrore",
+            Sub(f)
+                QuandoAperta("MessageBoxForm", Sub(m)
+                                                   Avviso = TestoMessaggio(m)
+                                                   m.Close()
+                                               End Sub)
+                Controllo(Of Button)(f, "Si_Button").PerformClick()
+            End Sub)
+        Try
+            Assert.Equal("Y", New BrinoTix.clsBrinoTix().GestioneErroreRest_Y_N("Errore di prova"))
+        Finally
+            Impostazioni("BrinoTix_zallafen_ServizioErroriZallaFen") = Indirizzo
+        End Try
+        Assert.StartsWith("La segnalazione non è stata inviata: ", Avviso)
+    End Sub
+
+    <Fact>
     Public Sub AttivazioneOnlineRifiutataPassaAlTelefono()
         Pulisci("SYTETOR")
         Dim Titolo As String = ""

@@ -40,10 +40,14 @@ Public Class frmGestioneErrore
                 If Len(GUID) = 0 Then GUID = "Demo"
             End If
             retry = vbCr + "Codice macchina: " + CodiceMacchina() + " OS: " + My.Computer.Info.OSFullName
-            If wsrv.SendMailServizioErroriZallaFen("YOUR_SERVICE_PASSWORD", lblTestoErrore.Text + retry + " Risposta:" + SINO + " GUID:" + GUID) Then
-                Cursor.Current = Cursors.Default
-                MsgBox("La segnalazione è stata inviata. Grazie.", MsgBoxStyle.Information)
-            End If
+            Try
+                If wsrv.SendMailServizioErroriZallaFen("YOUR_SERVICE_PASSWORD", lblTestoErrore.Text + retry + " Risposta:" + SINO + " GUID:" + GUID) Then
+                    Cursor.Current = Cursors.Default
+                    MsgBox("La segnalazione è stata inviata. Grazie.", MsgBoxStyle.Information)
+                End If
+            Catch ex As Exception
+                MsgBox("La segnalazione non è stata inviata: " & ex.Message, MsgBoxStyle.Exclamation)
+            End Try
             Cursor.Current = Cursors.Default
         End If
         Return True
@@ -58,6 +62,8 @@ Public Class frmGestioneErrore
         For Each share As ManagementObject In collection
             CodiceMacchina = share("ProcessorID")
         Next
+        collection.Dispose()
+        searcher.Dispose()
         Return CodiceMacchina
     End Function
 End Class

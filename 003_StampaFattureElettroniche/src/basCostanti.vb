@@ -69,7 +69,7 @@ Module basCostanti
         LcPercorsoTemp = Environment.GetEnvironmentVariable("TEMP")
         ' Example: "IT01_A.xml.p7m" gives folder "%TEMP%\IT01_A" and output
         ' "%TEMP%\IT01_A\IT01_A.xml".
-        LcCartella = LcPercorsoTemp & "\" & Replace(Replace(NomeFile, ".p7m", ""), ".xml", "")
+        LcCartella = LcPercorsoTemp & "\" & Replace(Replace(NomeFile, ".p7m", "", Compare:=CompareMethod.Text), ".xml", "", Compare:=CompareMethod.Text)
 
         LcFileNameNew = ""
         If (LcSuccess <> True) Then
@@ -91,7 +91,7 @@ Module basCostanti
         ' Find the original file name:
         ' Remove the ".p7m" from the end of the signed file to
         ' determine the original filename.
-        LcFileNameNew = LcCartella & "\" & Replace(NomeFile, ".p7m", "")
+        LcFileNameNew = LcCartella & "\" & Replace(NomeFile, ".p7m", "", Compare:=CompareMethod.Text)
 
         ' Deletes any earlier extraction first, so a file left at this path can only come from
         ' this call.
@@ -243,7 +243,8 @@ Module basCostanti
 
     ''' <summary>
     ''' With Automatico False the updater always runs. Otherwise it runs on first use or when the
-    ''' stored date is earlier than today, so at most once per calendar day.
+    ''' stored date is earlier than today, so at most once per calendar day, and never while
+    ''' Priorità is "0".
     ''' </summary>
     Public Sub ControlloAggiornamentoSito(ByVal Automatico As Boolean)
         Dim LanciaAggiornamento As Boolean = False
@@ -254,10 +255,8 @@ Module basCostanti
         LcStrPriorita = GetSetting("ZallaFenLiveUpdate", "VisualizzaStampaFE", "Priorità", "")
         'Priorità = 0     Non aggiornare; viene levato il check automatico
         Try
-            ' This turns the call into the non-automatic path, which launches the updater
-            ' unconditionally.
-            If LcStrPriorita = "0" Then
-                Automatico = False
+            If LcStrPriorita = "0" And Automatico = True Then
+                Exit Sub
             End If
             If Automatico = True Then
                 DataUpDate = GetSetting("VisualizzaStampaFE", "Costanti", "Aggiornamento", "")
@@ -327,7 +326,7 @@ Module basCostanti
     Public Sub RichiamaProfiloPannelli(ByVal ReportGrid As Janus.Windows.UI.Dock.UIPanelManager, ByVal NomeFile As String)
 
         Dim objFile As New IO.FileInfo(NomeFile)
-        Dim str As IO.FileStream
+        Dim str As IO.FileStream = Nothing
         If objFile.Exists = True Then
 
             Try
@@ -335,16 +334,15 @@ Module basCostanti
                 ReportGrid.LoadLayoutFile(str)
                 str.Close()
             Catch ex As Exception
-
+                If str IsNot Nothing Then str.Close()
             End Try
         End If
     End Sub
 
     Public Sub SalvaProfiloListe(ByVal ReportGrid As Janus.Windows.GridEX.GridEX, ByVal NomeFile As String)
         Try
-            ' All spaces are removed from the whole path, so callers that reload or remove this
-            ' layout must pass the already stripped name.
-            NomeFile = Replace(NomeFile, " ", "")
+            ' Spaces are removed from the file name only; RichiamaProfileListe strips them the same way.
+            NomeFile = IO.Path.Combine(IO.Path.GetDirectoryName(NomeFile), Replace(IO.Path.GetFileName(NomeFile), " ", ""))
             Dim str As IO.FileStream
             str = New IO.FileStream(NomeFile, IO.FileMode.Create)
             ReportGrid.SaveLayoutFile(str)
@@ -365,9 +363,9 @@ Module basCostanti
     End Sub
 
     Public Sub RichiamaProfileListe(ByVal ReportGrid As Janus.Windows.GridEX.GridEX, ByVal NomeFile As String)
-
+        NomeFile = IO.Path.Combine(IO.Path.GetDirectoryName(NomeFile), Replace(IO.Path.GetFileName(NomeFile), " ", ""))
         Dim objFile As New IO.FileInfo(NomeFile)
-        Dim str As IO.FileStream
+        Dim str As IO.FileStream = Nothing
         If objFile.Exists = True Then
 
             Try
@@ -375,7 +373,7 @@ Module basCostanti
                 ReportGrid.LoadLayoutFile(str)
                 str.Close()
             Catch ex As Exception
-
+                If str IsNot Nothing Then str.Close()
             End Try
         End If
     End Sub

@@ -23,8 +23,8 @@ Module basGestioneErrore
             ObjGestioneErrore = Nothing
 
         Catch Errore As Exception
-            ' Any failure while reporting shows only this generic message.
-            MsgBox("Errore imprevisto.", vbCritical, "Controllo:")
+            ' A failure while reporting shows the error and the failure.
+            MsgBox("Errore imprevisto." & vbCrLf & Descrizione & vbCrLf & Errore.Message, vbCritical, "Controllo:")
         End Try
     End Sub
 

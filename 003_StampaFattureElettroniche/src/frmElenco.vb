@@ -340,7 +340,7 @@ CaricaFile:
                 End If
 
             End If
-            Select Case Path.GetExtension(xFileXml)
+            Select Case LCase(Path.GetExtension(xFileXml))
                 Case ".xml"
                     xFileP7M = xFileXml
                 Case ".p7m"
@@ -364,8 +364,13 @@ CaricaFile:
                 Dim NomeCessionario As String = ""
                 Dim docStringa As String = ""
                 Dim serializer As XmlSerializer = New XmlSerializer(GetType(FatturaElettronicaType))
-                Dim fatturaelettronica As FatturaElettronicaType = CType(serializer.Deserialize(reader), FatturaElettronicaType)
+                Dim fatturaelettronica As FatturaElettronicaType = Nothing
+                fatturaelettronica = CType(serializer.Deserialize(reader), FatturaElettronicaType)
                 reader.Close()
+                If fatturaelettronica Is Nothing Then
+                    MsgBox("Il file " & xFileP7M & " non è una fattura elettronica e non è stato importato", MsgBoxStyle.Information, "Controllo:")
+                    GoTo SaltaFat
+                End If
                 ' One list row per body. A file with several bodies gives several rows sharing the
                 ' header's parties and the same NOMEFILEXML.
                 For j As Integer = 0 To fatturaelettronica.FatturaElettronicaBody.Count - 1
@@ -1207,7 +1212,7 @@ Errore:
         Try
             ' The output is named after the input: C:\Fatture\IT01_A.xml becomes IT01_A.html in
             ' TEMP. It is overwritten on every render of that file.
-            Dim NomeFileOutPut As String = Environment.GetEnvironmentVariable("TEMP") & "\" & Replace(Path.GetFileName(NomeFilexml), ".xml", ".html")
+            Dim NomeFileOutPut As String = Environment.GetEnvironmentVariable("TEMP") & "\" & Replace(Path.GetFileName(NomeFilexml), ".xml", ".html", Compare:=CompareMethod.Text)
             Dim myXslTrans As XslCompiledTransform = New XslCompiledTransform()
             Dim NomeFoglioStileXsl As String = Application.StartupPath & "\fatturaordinaria_v1.2.1.xsl"
             ' Ministeriale picks the stylesheet by transmission format, FPA12 or FPR12, and uses

@@ -7,6 +7,7 @@ Imports System.Text.RegularExpressions
 Namespace System.Management
 
     Public Class ManagementObjectSearcher
+        Inherits ComponentModel.Component
 
         Private ReadOnly Interrogazione As String
 
@@ -36,7 +37,7 @@ Namespace System.Management
     End Class
 
     Public Class ManagementObjectCollection
-        Implements IEnumerable(Of ManagementObject)
+        Implements IEnumerable(Of ManagementObject), IDisposable
 
         Private ReadOnly Oggetti As List(Of ManagementObject)
 
@@ -51,6 +52,10 @@ Namespace System.Management
         Private Function GetEnumeratorSemplice() As IEnumerator Implements IEnumerable.GetEnumerator
             Return GetEnumerator()
         End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Oggetti.Clear()
+        End Sub
 
     End Class
 
