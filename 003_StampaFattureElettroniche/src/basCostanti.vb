@@ -10,9 +10,7 @@ Module basCostanti
     ''' </summary>
     Public Sub ApriLink(ByVal ILink As String)
         Dim ProcessoApriLink As New Process
-        Dim PathSystem As String
 
-        PathSystem = Environment.GetFolderPath(Environment.SpecialFolder.System)
         Try
 
             ProcessoApriLink.StartInfo.FileName = ILink
@@ -53,7 +51,6 @@ Module basCostanti
     ''' </summary>
     Public Function estraiP7m(ByVal NomeFileP7M As String) As String
         Dim mCrypt As New Chilkat.Crypt2
-        Dim Tempo As New Chilkat.Cert
         Dim NomeFile As String
         Dim LcCartella As String
         Dim LcSuccess As Boolean

@@ -17,7 +17,6 @@ Public Class frmElenco
     ''' </summary>
     Dim DataI As DateTime = "01/01/1980"
     Dim DataF As DateTime = "01/01/1980"
-    Dim WB As WebBrowser = New WebBrowser()
 
     Dim VDemo As Boolean = False
 
@@ -43,7 +42,6 @@ Public Class frmElenco
     Dim StringaTuttiCedenti As String = "Tutti"
     Dim StringaTuttiCessionari As String = "Tutti"
     Dim ProfiloU As Boolean = True
-    Dim InitialZoom As Integer = 100
 
     ''' <summary>
     ''' Dispatches menu and toolbar commands by key. Several UICommand objects share a key, so each
@@ -130,7 +128,6 @@ Public Class frmElenco
 
                     Dim grSelezionati As GridEXSelectedItemCollection
                     Dim rowSelezionati As GridEXRow
-                    Dim ObjSelezionati As Object = Nothing
                     grSelezionati = rptcLista.SelectedItems
                     If grSelezionati.Count = 0 Then
                         MsgBox("Nessun dato selezionato", MsgBoxStyle.Information, "Controllo:")
@@ -160,9 +157,7 @@ Public Class frmElenco
 
                     Dim grSelezionati As GridEXSelectedItemCollection
                     Dim rowSelezionati As GridEXRow
-                    Dim ObjSelezionati As Object = Nothing
                     grSelezionati = rptcLista.SelectedItems
-                    Dim WR As New WebBrowser
                     If grSelezionati.Count = 0 Then
 
                         MsgBox("Nessun dato selezionato", MsgBoxStyle.Information, "Controllo:")
@@ -1040,7 +1035,6 @@ Errore:
 
     Private Sub grCedenti_Click(sender As Object, e As EventArgs) Handles grCedenti.Click
         Try
-            Dim Filtro As GridEXFilterCondition = New GridEXFilterCondition
             Dim row As GridEXRow = grCedenti.GetRow
             If row Is Nothing Then Exit Sub
             Dim Contenuto As String = row.Cells("CEDENTI").Value
@@ -1058,7 +1052,6 @@ Errore:
 
     Private Sub grCessionari_Click(sender As Object, e As EventArgs) Handles grCessionari.Click
         Try
-            Dim Filtro As GridEXFilterCondition = New GridEXFilterCondition
             Dim row As GridEXRow = grCessionari.GetRow
             Dim Contenuto As String = row.Cells("CESSIONARI").Value
 
@@ -1145,7 +1138,6 @@ Errore:
 
     Private Sub cmbAnnoFIltro_Closed(sender As Object, e As EventArgs) Handles cmbAnnoFIltro.Closed
         Try
-            Dim Filtro As GridEXFilterCondition = New GridEXFilterCondition
             Dim Contenuto As String = cmbAnnoFIltro.Text
             If Contenuto = "Tutti gli anni" Then Contenuto = ""
 
@@ -1164,7 +1156,6 @@ Errore:
 
     Private Sub cmbMeseFiltro_Closed(sender As Object, e As EventArgs) Handles cmbMeseFiltro.Closed
         Try
-            Dim Filtro As GridEXFilterCondition = New GridEXFilterCondition
             Dim Contenuto As String = cmbMeseFiltro.Text
             If Contenuto = "Tutti i mesi" Then Contenuto = ""
 

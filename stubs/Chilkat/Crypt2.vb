@@ -86,7 +86,4 @@ Namespace Chilkat
 
     End Class
 
-    Public Class Cert
-    End Class
-
 End Namespace
