@@ -163,7 +163,7 @@ Public Class TestElenco
 
         Assert.Equal(New Dictionary(Of String, Integer) From {{"Tutti", 2}, {"Tipografia Rossi S.r.l.", 1}, {"Bianchi Informatica S.p.A.", 2}}, Conteggi(Elenco.grCedenti, "CEDENTI"))
         Assert.Equal(New Dictionary(Of String, Integer) From {{"Tutti", 2}, {"Verdi Mario", 1}, {"Comune di Esempio", 2}}, Conteggi(Elenco.grCessionari, "CESSIONARI"))
-        Assert.Equal({"2023", "2024", "Tutti gli anni"}, Elenco.cmbAnnoFIltro.Items.Cast(Of Object).Select(Function(o) CStr(o)).OrderBy(Function(s) s).ToArray())
+        Assert.Equal({"2023", "2024", "Tutti gli anni"}, Elenco.cmbAnnoFiltro.Items.Cast(Of Object).Select(Function(o) CStr(o)).OrderBy(Function(s) s).ToArray())
     End Sub
 
     <Fact>
@@ -216,7 +216,7 @@ Public Class TestElenco
         Elenco.txtFiltro.Text = ""
         Assert.Equal(3, Lista.RowCount)
 
-        For Each Caso In {Tuple.Create(Elenco.cmbAnnoFIltro, "2024", 2, "Tutti gli anni"), Tuple.Create(Elenco.cmbMeseFiltro, "marzo", 1, "Tutti i mesi")}
+        For Each Caso In {Tuple.Create(Elenco.cmbAnnoFiltro, "2024", 2, "Tutti gli anni"), Tuple.Create(Elenco.cmbMeseFiltro, "marzo", 1, "Tutti i mesi")}
             Caso.Item1.Text = Caso.Item2
             Chiama(Caso.Item1, "OnDropDownClosed", EventArgs.Empty)
             Assert.Equal(Caso.Item3, Lista.RowCount)
@@ -361,7 +361,7 @@ Public Class TestElenco
         Dim ConSpazi As String = Path.Combine(Cartella("Con spazi"), "Lista prova")
         basCostanti.SalvaProfiloListe(Elenco.rptcLista, ConSpazi)
         Elenco.rptcLista.RootTable.Columns("NOMEFILEXML").Visible = False
-        basCostanti.RichiamaProfileListe(Elenco.rptcLista, ConSpazi)
+        basCostanti.RichiamaProfiloListe(Elenco.rptcLista, ConSpazi)
         Assert.True(Elenco.rptcLista.RootTable.Columns("NOMEFILEXML").Visible)
         Comando(Elenco, "Esci")
         Assert.All(Profili, Sub(p) Assert.True(File.Exists(p)))

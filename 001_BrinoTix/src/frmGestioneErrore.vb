@@ -27,7 +27,7 @@ Public Class frmGestioneErrore
         If chkInvia.Checked Then
             Cursor.Current = Cursors.WaitCursor
             Dim wsrv As New WebServiceZallaFen.ServizioErroriZallaFen
-            Dim retry As String = ""
+            Dim InfoMacchina As String = ""
             Dim GUID As String = "Non gestito"
             ' If the error text names both products, Parcellazione is checked last and its GUID
             ' wins. An empty GUID is reported as Demo.
@@ -39,9 +39,9 @@ Public Class frmGestioneErrore
                 GUID = LeggiDatoXml("Parcellazione", "GUID")
                 If Len(GUID) = 0 Then GUID = "Demo"
             End If
-            retry = vbCr + "Codice macchina: " + CodiceMacchina() + " OS: " + My.Computer.Info.OSFullName
+            InfoMacchina = vbCr + "Codice macchina: " + CodiceMacchina() + " OS: " + My.Computer.Info.OSFullName
             Try
-                If wsrv.SendMailServizioErroriZallaFen("YOUR_SERVICE_PASSWORD", lblTestoErrore.Text + retry + " Risposta:" + SINO + " GUID:" + GUID) Then
+                If wsrv.SendMailServizioErroriZallaFen("YOUR_SERVICE_PASSWORD", lblTestoErrore.Text + InfoMacchina + " Risposta:" + SINO + " GUID:" + GUID) Then
                     Cursor.Current = Cursors.Default
                     MsgBox("La segnalazione è stata inviata. Grazie.", MsgBoxStyle.Information)
                 End If
@@ -59,8 +59,8 @@ Public Class frmGestioneErrore
         Dim searcher As New ManagementObjectSearcher("Select * From Win32_Processor")
         Dim collection As ManagementObjectCollection = searcher.Get()
         CodiceMacchina = ""
-        For Each share As ManagementObject In collection
-            CodiceMacchina = share("ProcessorID")
+        For Each Processore As ManagementObject In collection
+            CodiceMacchina = Processore("ProcessorID")
         Next
         collection.Dispose()
         searcher.Dispose()

@@ -338,7 +338,7 @@ Module basCostanti
 
     Public Sub SalvaProfiloListe(ByVal ReportGrid As Janus.Windows.GridEX.GridEX, ByVal NomeFile As String)
         Try
-            ' Spaces are removed from the file name only; RichiamaProfileListe strips them the same way.
+            ' Spaces are removed from the file name only; RichiamaProfiloListe strips them the same way.
             NomeFile = IO.Path.Combine(IO.Path.GetDirectoryName(NomeFile), Replace(IO.Path.GetFileName(NomeFile), " ", ""))
             Dim str As IO.FileStream
             str = New IO.FileStream(NomeFile, IO.FileMode.Create)
@@ -350,7 +350,7 @@ Module basCostanti
         End Try
 
     End Sub
-    Public Sub RimuoviPrifiloListe(ByVal NomeFile As String)
+    Public Sub RimuoviProfiloListe(ByVal NomeFile As String)
         Try
             If IO.File.Exists(NomeFile) Then
                 IO.File.Delete(NomeFile)
@@ -359,7 +359,7 @@ Module basCostanti
         End Try
     End Sub
 
-    Public Sub RichiamaProfileListe(ByVal ReportGrid As Janus.Windows.GridEX.GridEX, ByVal NomeFile As String)
+    Public Sub RichiamaProfiloListe(ByVal ReportGrid As Janus.Windows.GridEX.GridEX, ByVal NomeFile As String)
         NomeFile = IO.Path.Combine(IO.Path.GetDirectoryName(NomeFile), Replace(IO.Path.GetFileName(NomeFile), " ", ""))
         Dim objFile As New IO.FileInfo(NomeFile)
         Dim str As IO.FileStream = Nothing

@@ -55,7 +55,7 @@ Partial Class frmElenco
         Me.FILTRO1 = New Janus.Windows.UI.CommandBars.UICommand("FILTRO")
         Me.txtFiltro = New Janus.Windows.GridEX.EditControls.EditBox()
         Me.MenuAnno1 = New Janus.Windows.UI.CommandBars.UICommand("MenuAnno")
-        Me.cmbAnnoFIltro = New Janus.Windows.EditControls.UIComboBox()
+        Me.cmbAnnoFiltro = New Janus.Windows.EditControls.UIComboBox()
         Me.MeseFiltro1 = New Janus.Windows.UI.CommandBars.UICommand("MeseFiltro")
         Me.cmbMeseFiltro = New Janus.Windows.EditControls.UIComboBox()
         Me.File = New Janus.Windows.UI.CommandBars.UICommand("File")
@@ -325,21 +325,21 @@ Partial Class frmElenco
         '
         'MenuAnno1
         '
-        Me.MenuAnno1.Control = Me.cmbAnnoFIltro
+        Me.MenuAnno1.Control = Me.cmbAnnoFiltro
         Me.MenuAnno1.Key = "MenuAnno"
         Me.MenuAnno1.Name = "MenuAnno1"
         '
-        'cmbAnnoFIltro
+        'cmbAnnoFiltro
         '
-        Me.cmbAnnoFIltro.ComboStyle = Janus.Windows.EditControls.ComboStyle.DropDownList
-        Me.cmbAnnoFIltro.Location = New System.Drawing.Point(533, 4)
-        Me.cmbAnnoFIltro.Name = "cmbAnnoFIltro"
-        Me.cmbAnnoFIltro.Size = New System.Drawing.Size(100, 20)
+        Me.cmbAnnoFiltro.ComboStyle = Janus.Windows.EditControls.ComboStyle.DropDownList
+        Me.cmbAnnoFiltro.Location = New System.Drawing.Point(533, 4)
+        Me.cmbAnnoFiltro.Name = "cmbAnnoFiltro"
+        Me.cmbAnnoFiltro.Size = New System.Drawing.Size(100, 20)
         SuperTipSettings1.ImageListProvider = Nothing
         SuperTipSettings1.Text = "Filtra per anno"
-        Me.JanusSuperTip1.SetSuperTip(Me.cmbAnnoFIltro, SuperTipSettings1)
-        Me.cmbAnnoFIltro.TabIndex = 4
-        Me.cmbAnnoFIltro.VisualStyle = Janus.Windows.UI.VisualStyle.Office2010
+        Me.JanusSuperTip1.SetSuperTip(Me.cmbAnnoFiltro, SuperTipSettings1)
+        Me.cmbAnnoFiltro.TabIndex = 4
+        Me.cmbAnnoFiltro.VisualStyle = Janus.Windows.UI.VisualStyle.Office2010
         '
         'MeseFiltro1
         '
@@ -538,7 +538,7 @@ Partial Class frmElenco
         'MenuAnno
         '
         Me.MenuAnno.CommandType = Janus.Windows.UI.CommandBars.CommandType.ControlContainer
-        Me.MenuAnno.Control = Me.cmbAnnoFIltro
+        Me.MenuAnno.Control = Me.cmbAnnoFiltro
         Me.MenuAnno.Description = "Anno"
         Me.MenuAnno.Key = "MenuAnno"
         Me.MenuAnno.Name = "MenuAnno"
@@ -991,7 +991,7 @@ Partial Class frmElenco
     Friend WithEvents UiCommand25 As Janus.Windows.UI.CommandBars.UICommand
     Friend WithEvents UiCommand27 As Janus.Windows.UI.CommandBars.UICommand
     Friend WithEvents UiCommand26 As Janus.Windows.UI.CommandBars.UICommand
-    Friend WithEvents cmbAnnoFIltro As Janus.Windows.EditControls.UIComboBox
+    Friend WithEvents cmbAnnoFiltro As Janus.Windows.EditControls.UIComboBox
     Friend WithEvents MenuAnno1 As Janus.Windows.UI.CommandBars.UICommand
     Friend WithEvents MenuAnno As Janus.Windows.UI.CommandBars.UICommand
     Friend WithEvents MeseFiltro As Janus.Windows.UI.CommandBars.UICommand

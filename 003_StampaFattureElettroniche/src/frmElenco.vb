@@ -579,23 +579,23 @@ CaricaFile:
                                 RowDett.BeginEdit()
                                 ' The value's text is matched against codes such as TP01. Anything
                                 ' else yields an empty cell.
-                                RowDett.Cells("CONDIZIONI").Value = CompletaCondizioniPagamaneto(pagamento.CondizioniPagamento.ToString)
+                                RowDett.Cells("CONDIZIONI").Value = CompletaCondizioniPagamento(pagamento.CondizioniPagamento.ToString)
                                 Dim dettagli As DettaglioPagamentoType() = pagamento.DettaglioPagamento
                                 ' Every detail writes into the same row. With several details the
                                 ' row keeps the last one's method and amount.
                                 For j2 = 0 To dettagli.Count - 1
-                                    Dim dette = dettagli(j2)
-                                    RowDett.Cells("MODALITA").Value = CompletaModalitaPagamaneto(dette.ModalitaPagamento.ToString)
-                                    If Len(dette.DataScadenzaPagamento) > 0 Then
-                                        If IsDate(dette.DataScadenzaPagamento) Then
+                                    Dim dettaglio = dettagli(j2)
+                                    RowDett.Cells("MODALITA").Value = CompletaModalitaPagamento(dettaglio.ModalitaPagamento.ToString)
+                                    If Len(dettaglio.DataScadenzaPagamento) > 0 Then
+                                        If IsDate(dettaglio.DataScadenzaPagamento) Then
                                             ' A date in 1980 or earlier, a default date included,
                                             ' leaves SCADENZA empty.
-                                            If DateAndTime.Year(dette.DataScadenzaPagamento) > "1980" Then
-                                                RowDett.Cells("SCADENZA").Value = dette.DataScadenzaPagamento
+                                            If DateAndTime.Year(dettaglio.DataScadenzaPagamento) > "1980" Then
+                                                RowDett.Cells("SCADENZA").Value = dettaglio.DataScadenzaPagamento
                                             End If
                                         End If
                                     End If
-                                    RowDett.Cells("IMPORTO").Value = dette.ImportoPagamento
+                                    RowDett.Cells("IMPORTO").Value = dettaglio.ImportoPagamento
 
                                 Next j2
                                 RowDett.EndEdit()
@@ -668,16 +668,16 @@ Fine:
         UiStatusBar.Panels("pgbTempo").ProgressBarValue = 0
         ' Rebuilt on every import. Tutti gli anni stands for no year and becomes an empty value
         ' when chosen.
-        cmbAnnoFIltro.Items.Clear()
-        cmbAnnoFIltro.Items.Add("Tutti gli anni")
+        cmbAnnoFiltro.Items.Clear()
+        cmbAnnoFiltro.Items.Add("Tutti gli anni")
         For j As Integer = 0 To lv.Items.Count - 1
-            cmbAnnoFIltro.Items.Add(lv.Items(j).Text)
+            cmbAnnoFiltro.Items.Add(lv.Items(j).Text)
         Next
-        cmbAnnoFIltro.Text = "Tutti gli anni"
+        cmbAnnoFiltro.Text = "Tutti gli anni"
         ' Reapplies the current search texts to the newly loaded rows.
         Filtra(txtFiltro.Text)
-        FIltraCedenti()
-        FIltraCessionari()
+        FiltraCedenti()
+        FiltraCessionari()
         Exit Function
 
 ' Every error resumes at the statement after the one that failed. Errors 91, 13 and 5 are dropped
@@ -701,68 +701,68 @@ Errore:
     ''' Adds the Italian description to a payment method code, so MP05 gives MP05 bonifico. Unknown
     ''' codes give an empty string.
     ''' </summary>
-    Private Function CompletaModalitaPagamaneto(CodPag As String) As String
-        CompletaModalitaPagamaneto = ""
+    Private Function CompletaModalitaPagamento(CodPag As String) As String
+        CompletaModalitaPagamento = ""
         Select Case CodPag
             Case "MP01"
-                CompletaModalitaPagamaneto = CodPag & " contanti"
+                CompletaModalitaPagamento = CodPag & " contanti"
             Case "MP02"
-                CompletaModalitaPagamaneto = CodPag & " assegno"
+                CompletaModalitaPagamento = CodPag & " assegno"
             Case "MP03"
-                CompletaModalitaPagamaneto = CodPag & " assegno circolare"
+                CompletaModalitaPagamento = CodPag & " assegno circolare"
             Case "MP04"
-                CompletaModalitaPagamaneto = CodPag & " contanti presso Tesoreria"
+                CompletaModalitaPagamento = CodPag & " contanti presso Tesoreria"
             Case "MP05"
-                CompletaModalitaPagamaneto = CodPag & " bonifico"
+                CompletaModalitaPagamento = CodPag & " bonifico"
             Case "MP06"
-                CompletaModalitaPagamaneto = CodPag & " vaglia cambiario"
+                CompletaModalitaPagamento = CodPag & " vaglia cambiario"
             Case "MP07"
-                CompletaModalitaPagamaneto = CodPag & " bollettino bancario"
+                CompletaModalitaPagamento = CodPag & " bollettino bancario"
             Case "MP08"
-                CompletaModalitaPagamaneto = CodPag & " carta di pagamento"
+                CompletaModalitaPagamento = CodPag & " carta di pagamento"
             Case "MP09"
-                CompletaModalitaPagamaneto = CodPag & " RID"
+                CompletaModalitaPagamento = CodPag & " RID"
             Case "MP10"
-                CompletaModalitaPagamaneto = CodPag & " RID utenze"
+                CompletaModalitaPagamento = CodPag & " RID utenze"
             Case "MP11"
-                CompletaModalitaPagamaneto = CodPag & " RID veloce"
+                CompletaModalitaPagamento = CodPag & " RID veloce"
             Case "MP12"
-                CompletaModalitaPagamaneto = CodPag & " Riba"
+                CompletaModalitaPagamento = CodPag & " Riba"
             Case "MP13"
-                CompletaModalitaPagamaneto = CodPag & " MAV"
+                CompletaModalitaPagamento = CodPag & " MAV"
             Case "MP14"
-                CompletaModalitaPagamaneto = CodPag & " quietanza erario stato"
+                CompletaModalitaPagamento = CodPag & " quietanza erario stato"
             Case "MP15"
-                CompletaModalitaPagamaneto = CodPag & " giroconto su conti di contabilità speciale"
+                CompletaModalitaPagamento = CodPag & " giroconto su conti di contabilità speciale"
             Case "MP16"
-                CompletaModalitaPagamaneto = CodPag & " domiciliazione bancaria"
+                CompletaModalitaPagamento = CodPag & " domiciliazione bancaria"
             Case "MP17"
-                CompletaModalitaPagamaneto = CodPag & " domiciliazione postale"
+                CompletaModalitaPagamento = CodPag & " domiciliazione postale"
             Case "MP18"
-                CompletaModalitaPagamaneto = CodPag & " bollettino di c/c postale"
+                CompletaModalitaPagamento = CodPag & " bollettino di c/c postale"
             Case "MP19"
-                CompletaModalitaPagamaneto = CodPag & " SEPA Direct Debit"
+                CompletaModalitaPagamento = CodPag & " SEPA Direct Debit"
             Case "MP20"
-                CompletaModalitaPagamaneto = CodPag & " SEPA Direct Debit CORE"
+                CompletaModalitaPagamento = CodPag & " SEPA Direct Debit CORE"
             Case "MP21"
-                CompletaModalitaPagamaneto = CodPag & " SEPA Direct Debit B2B"
+                CompletaModalitaPagamento = CodPag & " SEPA Direct Debit B2B"
             Case "MP22"
-                CompletaModalitaPagamaneto = CodPag & " Trattenuta su somme già riscosse"
+                CompletaModalitaPagamento = CodPag & " Trattenuta su somme già riscosse"
         End Select
 
     End Function
     ''' <summary>
     ''' Same for payment terms. Unknown codes give an empty string.
     ''' </summary>
-    Private Function CompletaCondizioniPagamaneto(CodPag As String) As String
-        CompletaCondizioniPagamaneto = ""
+    Private Function CompletaCondizioniPagamento(CodPag As String) As String
+        CompletaCondizioniPagamento = ""
         Select Case CodPag
             Case "TP01"
-                CompletaCondizioniPagamaneto = "TP01 pagamento a rate"
+                CompletaCondizioniPagamento = "TP01 pagamento a rate"
             Case "TP02"
-                CompletaCondizioniPagamaneto = "TP02 pagamento completo"
+                CompletaCondizioniPagamento = "TP02 pagamento completo"
             Case "TP03"
-                CompletaCondizioniPagamaneto = "TP03 anticipo"
+                CompletaCondizioniPagamento = "TP03 anticipo"
         End Select
     End Function
 
@@ -936,7 +936,7 @@ Errore:
 
         Try
             RichiamaProfiloPannelli(UiPanelManager1, "C:\WelvaNor\StampaFattureElettroniche")
-            RichiamaProfileListe(rptcLista, "C:\WelvaNor\StampaFattureElettronicheLista")
+            RichiamaProfiloListe(rptcLista, "C:\WelvaNor\StampaFattureElettronicheLista")
         Catch ex As Exception
         End Try
         cmbModulo.Items.Clear()
@@ -974,14 +974,14 @@ Errore:
     End Sub
 
     Private Sub txtCercaCedenti_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtCercaCedenti.TextChanged
-        FIltraCedenti()
+        FiltraCedenti()
     End Sub
 
     Private Sub txtCercaCedenti_ButtonClick(sender As Object, e As EventArgs) Handles txtCercaCedenti.ButtonClick
-        FIltraCedenti()
+        FiltraCedenti()
     End Sub
 
-    Private Sub FIltraCedenti()
+    Private Sub FiltraCedenti()
         Try
             Dim Filtro As GridEXFilterCondition = New GridEXFilterCondition
             Dim FiltroTotale As GridEXFilterCondition = New GridEXFilterCondition
@@ -1004,7 +1004,7 @@ Errore:
         End Try
     End Sub
 
-    Private Sub FIltraCessionari()
+    Private Sub FiltraCessionari()
         Try
             Dim Filtro As GridEXFilterCondition = New GridEXFilterCondition
             Dim FiltroTotale As GridEXFilterCondition = New GridEXFilterCondition
@@ -1067,11 +1067,11 @@ Errore:
     End Sub
 
     Private Sub txtCercaCessionari_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtCercaCessionari.TextChanged
-        FIltraCessionari()
+        FiltraCessionari()
     End Sub
 
     Private Sub txtCercaCessionari_ButtonClick(sender As Object, e As EventArgs) Handles txtCercaCessionari.ButtonClick
-        FIltraCessionari()
+        FiltraCessionari()
     End Sub
 
     Private Sub grCessionari_FormattingRow(sender As Object, e As RowLoadEventArgs) Handles grCessionari.FormattingRow
@@ -1128,17 +1128,17 @@ Errore:
 
     End Sub
 
-    Private Sub cmbAnnoFIltro_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbAnnoFIltro.SelectedIndexChanged
+    Private Sub cmbAnnoFiltro_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbAnnoFiltro.SelectedIndexChanged
 
     End Sub
 
-    Private Sub cmbAnnoFIltro_Click(sender As Object, e As EventArgs) Handles cmbAnnoFIltro.Click
+    Private Sub cmbAnnoFiltro_Click(sender As Object, e As EventArgs) Handles cmbAnnoFiltro.Click
 
     End Sub
 
-    Private Sub cmbAnnoFIltro_Closed(sender As Object, e As EventArgs) Handles cmbAnnoFIltro.Closed
+    Private Sub cmbAnnoFiltro_Closed(sender As Object, e As EventArgs) Handles cmbAnnoFiltro.Closed
         Try
-            Dim Contenuto As String = cmbAnnoFIltro.Text
+            Dim Contenuto As String = cmbAnnoFiltro.Text
             If Contenuto = "Tutti gli anni" Then Contenuto = ""
 
             rptcLista.Row = -2
