@@ -524,10 +524,7 @@ CaricaFile:
 
                     For j2 As Integer = 0 To linee.Count - 1
                         Dim Linea = linee(j2)
-                        ' Index 0 must be the RIGHI table among the root's child tables, since its
-                        ' child holds the line rows. Reordering the layout's child tables breaks
-                        ' this.
-                        RowDett = rptcLista.AddItem(RowRighi, rptcLista.RootTable.ChildTables(0).ChildTables(0))
+                        RowDett = rptcLista.AddItem(RowRighi, rptcLista.RootTable.ChildTables("RIGHI").ChildTables(0))
                         RowDett.BeginEdit()
                         RowDett.Cells("NRLINEA").Value = Linea.NumeroLinea
                         RowDett.Cells("descrizione").Value = Linea.Descrizione
@@ -573,9 +570,7 @@ CaricaFile:
                             RowPagamento.EndEdit()
                             For j3 = 0 To pagamenti.Count - 1
                                 Dim pagamento = pagamenti(j3)
-                                ' Index 2 must be the PAGAMENTO table among the root's child
-                                ' tables, since the new row goes under RowPagamento.
-                                RowDett = rptcLista.AddItem(RowPagamento, rptcLista.RootTable.ChildTables(2).ChildTables(0))
+                                RowDett = rptcLista.AddItem(RowPagamento, rptcLista.RootTable.ChildTables("PAGAMENTO").ChildTables(0))
                                 RowDett.BeginEdit()
                                 ' The value's text is matched against codes such as TP01. Anything
                                 ' else yields an empty cell.
@@ -617,9 +612,7 @@ CaricaFile:
                             RowAllegati.EndEdit()
                             For j3 = 0 To Allegati.Count - 1
                                 Dim Allegato = Allegati(j3)
-                                ' Index 3 must be the ALLEGATI table among the root's child
-                                ' tables, since the new row goes under RowAllegati.
-                                RowDett = rptcLista.AddItem(RowAllegati, rptcLista.RootTable.ChildTables(3).ChildTables(0))
+                                RowDett = rptcLista.AddItem(RowAllegati, rptcLista.RootTable.ChildTables("ALLEGATI").ChildTables(0))
                                 RowDett.BeginEdit()
 
                                 RowDett.Cells("ALLEGATO").Value = Allegato.NomeAttachment
