@@ -478,14 +478,14 @@ CaricaFile:
                         ' Both sides go through the short date format and back, so only the
                         ' calendar day counts. 05/03/2019 18:00 is not earlier than 05/03/2019
                         ' 09:00.
-                        If CDate(FormatDateTime(fattureelttbody.DatiGenerali.DatiGeneraliDocumento.Data, 2)) < CDate(FormatDateTime(DataI, 2)) Then
+                        If CDate(FormatDateTime(fattureelttbody.DatiGenerali.DatiGeneraliDocumento.Data, DateFormat.ShortDate)) < CDate(FormatDateTime(DataI, DateFormat.ShortDate)) Then
                             DataI = fattureelttbody.DatiGenerali.DatiGeneraliDocumento.Data
                         End If
                     End If
                     If DateAndTime.Year(DataF) = "1980" Then
                         DataF = fattureelttbody.DatiGenerali.DatiGeneraliDocumento.Data
                     Else
-                        If CDate(FormatDateTime(fattureelttbody.DatiGenerali.DatiGeneraliDocumento.Data, 2)) > CDate(FormatDateTime(DataF, 2)) Then
+                        If CDate(FormatDateTime(fattureelttbody.DatiGenerali.DatiGeneraliDocumento.Data, DateFormat.ShortDate)) > CDate(FormatDateTime(DataF, DateFormat.ShortDate)) Then
                             DataF = fattureelttbody.DatiGenerali.DatiGeneraliDocumento.Data
                         End If
                     End If
